@@ -7,6 +7,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class admin_highavailability_upgradehanode_aspx
         Inherits Global.admin_highavailability_upgradehanode
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -540,7 +541,6 @@ Namespace ASP
             ctrl.Height = New Unit(290.0R, UnitType.Pixel)
             ctrl.TextMode = TextBoxMode.MultiLine
             ctrl.Rows = 14
-            ctrl.ValidateRequestMode = System.Web.UI.ValidateRequestMode.Disabled
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "line-height: 20px;")
             Me.__PageInspector_SetTraceData(New Object() {ctrl, Nothing, 10737, 181, False})
             Return ctrl
@@ -856,7 +856,6 @@ Namespace ASP
             Me.SetStringResourcePointer(__stringResource, 0)
             Me.__BuildControlTree(Me)
             Me.AddWrappedFileDependencies(__fileDependencies)
-            Me.ValidateRequestMode = System.Web.UI.ValidateRequestMode.Disabled
         End Sub
 
         <DebuggerNonUserCode()>
