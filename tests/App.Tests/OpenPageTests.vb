@@ -72,13 +72,14 @@ Public Class OpenPageTests
     Public Sub ClientAccessLicencesNeedCurrentAnnualSupport()
         Database.AddSecurityAdministrator("admin")
         Database.AddNode(1, "HANODE01", "/tmp/hanode01")
-        Database.Query("INSERT INTO [Licenses] VALUES (1, 'Client Access Licenses', 'Test', 25, NULL, 'none')")
+        Dim AddLicense As String = "INSERT INTO [Licenses] ([LicenseID], [LicenseType], [NoLicenses], [SupportExpires]) VALUES (@p0, @p1, @p2, @p3)"
+        Database.Query(AddLicense, 1, "Client Access Licenses", 25, DBNull.Value)
         Dim User As New Browser
         User.SignIn("admin")
 
         ' No annual support, then an expired one: the page ends at the redirect
-        For Each AnnualSupport As String In {"", "INSERT INTO [Licenses] VALUES (2, 'Annual Support', 'Test', 25, '2020-01-01', 'none')"}
-            If AnnualSupport <> "" Then Database.Query(AnnualSupport)
+        For Each AnnualSupport As Boolean In {False, True}
+            If AnnualSupport Then Database.Query(AddLicense, 2, "Annual Support", 25, "2020-01-01")
             User.Open(Browser.PagePath & "?HANodeID=1")
             Assert.Equal("/error/annualsupportexpired.aspx", User.Location)
             Assert.DoesNotContain("HANODE01", User.Body)

@@ -81,11 +81,11 @@ Public Class Database
     End Sub
 
     Public Shared Sub AddNode(ByVal HANodeID As Integer, ByVal ServerName As String, ByVal InstallPath As String)
-        Query("INSERT INTO [HANodes] ([HANodeID], [ServerName], [InstallPath], [BuildNo]) VALUES (@p0, @p1, @p2, 1)", HANodeID, ServerName, InstallPath)
+        Query("INSERT INTO [HANodes] ([HANodeID], [ServerName], [InstallPath], [BuildNo]) VALUES (@p0, @p1, @p2, @p3)", HANodeID, ServerName, InstallPath, 1)
     End Sub
 
     Public Shared Sub AddSecurityAdministrator(ByVal UserID As String)
-        Query("INSERT INTO [SecurityAdministrators] ([UserID], [Role]) VALUES (@p0, 'PS High Availability Nodes')", UserID)
+        Query("INSERT INTO [SecurityAdministrators] ([UserID], [Role]) VALUES (@p0, @p1)", UserID, "PS High Availability Nodes")
     End Sub
 
     Public Shared Sub SetBackupAccount(ByVal UserName As String, ByVal Password As String)
