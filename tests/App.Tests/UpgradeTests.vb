@@ -45,15 +45,14 @@ Public Class UpgradeTests
         Assert.True(File.Exists(Path.Combine(NodeFolder, "setup", "scripts", "HA-Upgrade-CopyFiles.ps1")))
         Assert.False(Directory.Exists(Path.Combine(NodeFolder, "hanodebackup")))
         Assert.Equal(Database.Query("SELECT [BuildNo] FROM [SystemSettings]").Rows(0)(0),
-                     Database.Query("SELECT [BuildNo] FROM [HANodes] WHERE [HANodeID] = 1").Rows(0)(0))
+                     Database.Query("SELECT [BuildNo] FROM [HANodes] WHERE [HANodeID] = @p0", 1).Rows(0)(0))
         Directory.Delete(NodeFolder, True)
     End Sub
 
     <Fact>
     Public Sub EmptyAccountClearsTheStatusAndRunsNoStage()
         OpenNode(NodeFolder)
-        Dim Body As String = User.Body
-        User.Body = Body.Replace("value=""corp\upgrader""", "value=""""")
+        User.Body = User.Body.Replace("value=""corp\upgrader""", "value=""""")
 
         User.PostBack("UpgradeButton")
 
