@@ -358,11 +358,12 @@ Partial Class admin_highavailability_upgradehanode
 
         Dim tempScript As String = Script
 
-        tempScript = Replace(tempScript, "[HostName]", HostName)
-        tempScript = Replace(tempScript, "[SourceFolder]", SourceFolder)
-        tempScript = Replace(tempScript, "[DestinationFolder]", DestinationFolder)
-        tempScript = Replace(tempScript, "[PrivilegedAccountUserName]", PrivilegedAccountUserName)
-        tempScript = Replace(tempScript, "[PrivilegedAccountPassword]", PrivilegedAccountPassword)
+        ' The values stand in the scripts' single-quoted strings, so each of PowerShell's single quotes in them is doubled
+        tempScript = Replace(tempScript, "[HostName]", Regex.Replace(HostName & "", "['\u2018-\u201B]", "$0$0"))
+        tempScript = Replace(tempScript, "[SourceFolder]", Regex.Replace(SourceFolder & "", "['\u2018-\u201B]", "$0$0"))
+        tempScript = Replace(tempScript, "[DestinationFolder]", Regex.Replace(DestinationFolder & "", "['\u2018-\u201B]", "$0$0"))
+        tempScript = Replace(tempScript, "[PrivilegedAccountUserName]", Regex.Replace(PrivilegedAccountUserName & "", "['\u2018-\u201B]", "$0$0"))
+        tempScript = Replace(tempScript, "[PrivilegedAccountPassword]", Regex.Replace(PrivilegedAccountPassword & "", "['\u2018-\u201B]", "$0$0"))
 
         ReplaceScriptVariables = tempScript
 

@@ -40,11 +40,13 @@ Namespace Passwordstate
 
 
         ' Runs the script in PowerShell and returns what it wrote, trimmed: "Success", or the error.
+        ' The script goes in an environment variable, which other users can't read, not in the command line.
         Public Shared Function RunPowerShellScript(ByVal Script As String) As String
 
             Dim PowerShell As New Process
             PowerShell.StartInfo.FileName = "pwsh"
-            PowerShell.StartInfo.Arguments = "-NoLogo -NonInteractive -EncodedCommand " & Convert.ToBase64String(System.Text.Encoding.Unicode.GetBytes(Script))
+            PowerShell.StartInfo.Arguments = "-NoLogo -NonInteractive -Command Invoke-Expression $env:HAUpgradeScript"
+            PowerShell.StartInfo.EnvironmentVariables("HAUpgradeScript") = Script
             PowerShell.StartInfo.UseShellExecute = False
             PowerShell.StartInfo.RedirectStandardOutput = True
             PowerShell.StartInfo.RedirectStandardError = True

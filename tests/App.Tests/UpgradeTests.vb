@@ -8,7 +8,8 @@ Public Class UpgradeTests
     Public Sub New()
         Database.Clear()
         Database.AddSecurityAdministrator("admin")
-        Database.SetBackupAccount("corp\upgrader", "secret")
+        ' A password with a quote and a "<", as passwords have
+        Database.SetBackupAccount("corp\upgrader", "it's<secret")
         User.SignIn("admin")
     End Sub
 
