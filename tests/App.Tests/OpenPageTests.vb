@@ -1,4 +1,4 @@
-' Job 1: open the page for an HA node. No licence rows: the page redirects to /error/recordnotfound.aspx
+' Opening the page for an HA node. No licence rows: the page redirects to /error/recordnotfound.aspx
 ' without ending the response, so these tests read the page rendered behind that redirect.
 <Collection("Site")>
 Public Class OpenPageTests

@@ -1,4 +1,4 @@
-' Job 2: run the upgrade, posting back UpgradeButton stage after stage as the page script does.
+' Running the upgrade, posting back UpgradeButton stage after stage as the page script does.
 <Collection("Site")>
 Public Class UpgradeTests
 
