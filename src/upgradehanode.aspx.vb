@@ -178,7 +178,7 @@ Partial Class admin_highavailability_upgradehanode
                 Session("HANodeID") = row("HANodeID").ToString() 
                 Session("ServerName") = row("ServerName").ToString() 
                 Session("HANodeInstallPath") = row("InstallPath").ToString().ToLower()
-                Session("PrimaryNodeInstallPath") = Request.PhysicalApplicationPath.ToString().ToLower().ToLower()
+                Session("PrimaryNodeInstallPath") = Request.PhysicalApplicationPath.ToLower()
             Next
         End If 
 
