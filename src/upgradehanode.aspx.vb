@@ -165,7 +165,6 @@ Partial Class admin_highavailability_upgradehanode
     
     Public Sub GetHAServerDetails ()
 
-        Dim LinkedServerName As String = ""
         Dim serverDataTable As New System.Data.DataTable 
         serverDataTable = HighAvailability.QueryHANodes(Request.QueryString("HANodeID"))
 
@@ -194,7 +193,6 @@ Partial Class admin_highavailability_upgradehanode
         Dim returnValue As String = ""
         Dim PowerShellScriptPath As String = ""
         Dim ScriptsFolder As String = System.Web.HttpContext.Current.Server.MapPath("/setup/scripts/")
-        Dim myFileStream As FileStream
         Dim myStreamReader As StreamReader
         Dim clearPSScript As String = ""
 
