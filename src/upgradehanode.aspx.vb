@@ -200,7 +200,7 @@ Partial Class admin_highavailability_upgradehanode
 
         If Me.BackupUserName.Text = "" or Me.BackupPassword.Text = "" 
             StartupScript = "ClearUpgradeStatus();"
-            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
             Exit Sub
         End If
 
@@ -211,7 +211,7 @@ Partial Class admin_highavailability_upgradehanode
                 Case Is < 1
                     UpgradeStage.Text = "1"
                     StartupScript = "NextUpgradeStep('- Stopping Passwordstate Windows Services.....');"
-                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     
                 Case Is < 2
                     UpgradeStage.Text = "2"
@@ -228,11 +228,11 @@ Partial Class admin_highavailability_upgradehanode
                     
                     If returnValue = "Success"
                         StartupScript = "NextUpgradeStep('- Backing up configuration files.....');"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
                     
                 Case Is < 3
@@ -250,11 +250,11 @@ Partial Class admin_highavailability_upgradehanode
                     
                     If returnValue = "Success"
                         StartupScript = "NextUpgradeStep('- Deleting old files.....');"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
                 
                 Case Is < 4
@@ -272,11 +272,11 @@ Partial Class admin_highavailability_upgradehanode
                     
                     If returnValue = "Success"
                         StartupScript = "NextUpgradeStep('- Copying updated files files.....');"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
                 
                 Case Is < 5
@@ -294,11 +294,11 @@ Partial Class admin_highavailability_upgradehanode
                     
                     If returnValue = "Success"
                         StartupScript = "NextUpgradeStep('- Restoring configuration files.....');"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
                 
                 Case Is < 6
@@ -316,11 +316,11 @@ Partial Class admin_highavailability_upgradehanode
                     
                     If returnValue = "Success"
                         StartupScript = "NextUpgradeStep('- Starting Passwordstate Windows Services.....');"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
                 
                 Case Is < 7
@@ -339,11 +339,11 @@ Partial Class admin_highavailability_upgradehanode
                     If returnValue = "Success"
                         HighAvailability.UpdateHANodeBuildNo(Session("HANodeID"))
                         StartupScript = "UpgradeComplete();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     Else
                         UpgradeError.Text = returnValue
                         StartupScript = "UpgradeError();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript.ToString(), True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", StartupScript, True)
                     End If
             
             End Select 
