@@ -356,14 +356,21 @@ Partial Class admin_highavailability_upgradehanode
 
         Dim tempScript As String = Script
 
-        ' The values stand in the scripts' single-quoted strings, so each of PowerShell's single quotes in them is doubled
-        tempScript = Replace(tempScript, "[HostName]", Regex.Replace(HostName & "", "['\u2018-\u201B]", "$0$0"))
-        tempScript = Replace(tempScript, "[SourceFolder]", Regex.Replace(SourceFolder & "", "['\u2018-\u201B]", "$0$0"))
-        tempScript = Replace(tempScript, "[DestinationFolder]", Regex.Replace(DestinationFolder & "", "['\u2018-\u201B]", "$0$0"))
-        tempScript = Replace(tempScript, "[PrivilegedAccountUserName]", Regex.Replace(PrivilegedAccountUserName & "", "['\u2018-\u201B]", "$0$0"))
-        tempScript = Replace(tempScript, "[PrivilegedAccountPassword]", Regex.Replace(PrivilegedAccountPassword & "", "['\u2018-\u201B]", "$0$0"))
+        tempScript = Replace(tempScript, "[HostName]", QuoteScriptValue(HostName))
+        tempScript = Replace(tempScript, "[SourceFolder]", QuoteScriptValue(SourceFolder))
+        tempScript = Replace(tempScript, "[DestinationFolder]", QuoteScriptValue(DestinationFolder))
+        tempScript = Replace(tempScript, "[PrivilegedAccountUserName]", QuoteScriptValue(PrivilegedAccountUserName))
+        tempScript = Replace(tempScript, "[PrivilegedAccountPassword]", QuoteScriptValue(PrivilegedAccountPassword))
 
         ReplaceScriptVariables = tempScript
+
+    End Function
+
+
+    ' A value as it stands in the scripts' single-quoted strings: each of PowerShell's single quotes is doubled
+    Function QuoteScriptValue(ByVal Value As String) As String
+
+        QuoteScriptValue = Regex.Replace(Value & "", "['\u2018-\u201B]", "$0$0")
 
     End Function
 
